@@ -1,0 +1,34 @@
+Namespace MusicLibrary
+Module Functions
+    Public intCount As Integer
+    ''' <summary>
+    ''' Counts only the immediate subfolders of strPath, not deeper levels. A folder with no
+    ''' subfolders returns 0.
+    ''' </summary>
+    Public Function CountDirectories(ByVal strPath As String) As Integer
+        Dim intMain As New IO.DirectoryInfo(strPath)
+        Dim subsub As IO.FileSystemInfo
+        Dim dirCount As Integer
+
+        For Each subsub In intMain.GetDirectories
+
+            ' Keeps the window responsive while a large folder is listed.
+            Application.DoEvents()
+
+            dirCount += 1
+
+        Next
+
+        Return dirCount
+
+
+    End Function
+    Public Function DisplayError(ByVal msg As String) As String
+        Dim fMusicLibrary As New frmMusicLibrary()
+
+        Return fMusicLibrary.TextBox1.Text = fMusicLibrary.TextBox1.Text & Environment.NewLine & msg
+
+
+    End Function
+End Module
+End Namespace
