@@ -48,6 +48,10 @@ Public Class Album
     Public Sub New()
     End Sub
     Public Sub New(ByVal Artist As String, ByVal Album As String, ByVal TrackNum As Integer, ByVal TrackTitle As String)
+        Me.Artist = Artist
+        Me.Album = Album
+        Me.TrackNumber = TrackNum
+        Me.TrackTitle = TrackTitle
     End Sub
 End Class
 End Namespace
