@@ -40,6 +40,14 @@ Public Class FrmMusicLibraryTests
         Return form
     End Function
 
+    ' The tree, progress bar, count and error box are as the window opened.
+    Private Sub AssertAsOpened(ByVal form As frmMusicLibrary)
+        Assert.Empty(form.TreeView1.Nodes)
+        Assert.Equal(0, form.ProgressBar.Value)
+        Assert.Equal("", form.Label2.Text)
+        Assert.Equal("Error Messages", form.TextBox1.Text)
+    End Sub
+
     Private Function Names(ByVal nodes As TreeNodeCollection) As String()
         Dim result As New List(Of String)
         For Each node As TreeNode In nodes
@@ -123,10 +131,7 @@ Public Class FrmMusicLibraryTests
             form.btnSearchForMusic.PerformClick()
 
             Assert.Equal({"OK"}, answers.Unanswered.ToArray())
-            Assert.Empty(form.TreeView1.Nodes)
-            Assert.Equal(0, form.ProgressBar.Value)
-            Assert.Equal("", form.Label2.Text)
-            Assert.Equal("Error Messages", form.TextBox1.Text)
+            AssertAsOpened(form)
         End Using
     End Sub
 
@@ -138,9 +143,7 @@ Public Class FrmMusicLibraryTests
             form.btnRecordToDB.PerformClick()
 
             Assert.Single(answers.Unanswered)
-            Assert.Empty(form.TreeView1.Nodes)
-            Assert.Equal("", form.Label2.Text)
-            Assert.Equal("Error Messages", form.TextBox1.Text)
+            AssertAsOpened(form)
         End Using
     End Sub
 End Class
