@@ -24,9 +24,10 @@ Module Functions
 
     End Function
     Public Function DisplayError(ByVal msg As String) As String
-        Dim fMusicLibrary As New frmMusicLibrary()
+        Dim fMusicLibrary As frmMusicLibrary = CType(Application.OpenForms("frmMusicLibrary"), frmMusicLibrary)
 
-        Return fMusicLibrary.TextBox1.Text = fMusicLibrary.TextBox1.Text & Environment.NewLine & msg
+        fMusicLibrary.TextBox1.Text = fMusicLibrary.TextBox1.Text & Environment.NewLine & msg
+        Return fMusicLibrary.TextBox1.Text
 
 
     End Function

@@ -27,24 +27,26 @@ Public Class frmMusicLibrary
         Dim sub2 As IO.FileSystemInfo
         Dim dirCount, subCount As Integer
 
-        OpenFolder.ShowDialog()
+        If OpenFolder.ShowDialog() <> DialogResult.OK Then Exit Sub
         path = OpenFolder.SelectedPath
         ' Stops before the tree is cleared when no folder is selected.
         If path = "" Then Exit Sub
+        btnSearchForMusic.Enabled = False
         TreeView1.Nodes.Clear()
 
         Dim myDir As New IO.DirectoryInfo(path)
         ' The first pass counts only top-level subfolders, so the bar steps once per top-level
         ' folder. For example, 5 folders gives a Maximum of 5.
-        For Each strSubDir In myDir.GetDirectories
-            subCount += 1
-        Next
-        With ProgressBar
-            .Step = 1
-            .Minimum = 0
-            .Maximum = subCount
-        End With
         Try
+            For Each strSubDir In myDir.GetDirectories
+                subCount += 1
+            Next
+            With ProgressBar
+                .Step = 1
+                .Minimum = 0
+                .Value = 0
+                .Maximum = subCount
+            End With
 
             For Each strSubDir In myDir.GetDirectories
                 dirCount += 1
@@ -82,6 +84,7 @@ Public Class frmMusicLibrary
         ' The total covers two levels. For example, 3 top-level folders with 2 children each gives
         ' 9.
         Label2.Text = dirCount & " total directories found."
+        btnSearchForMusic.Enabled = True
 
     End Sub
 

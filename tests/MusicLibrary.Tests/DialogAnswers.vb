@@ -19,7 +19,7 @@ Public Class DialogAnswers
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         If Unanswered.Count = 0 Then Exit Sub
         For Each dialog As Form In Application.OpenForms
-            If dialog.Modal AndAlso dialog.DialogResult = DialogResult.None Then
+            If dialog.Modal AndAlso dialog.Visible Then
                 Dim button As Button = FindButton(dialog, Unanswered.Peek())
                 If button IsNot Nothing Then
                     Unanswered.Dequeue()

@@ -26,12 +26,12 @@ Public Class FrmMusicLibraryTests
         Return bytes.ToArray()
     End Function
 
-    ' Scans root as a user would: the folder dialog opens on it and both dialogs get OK.
-    Private Function ScanRoot() As frmMusicLibrary
+    ' Scans a folder as a user would: the folder dialog opens on it and both dialogs get OK.
+    Private Function Scan(ByVal folder As String) As frmMusicLibrary
         Dim form As New frmMusicLibrary()
         Using answers As New DialogAnswers("OK", "OK")
             form.Show()
-            form.OpenFolder.SelectedPath = root
+            form.OpenFolder.SelectedPath = folder
 
             form.btnSearchForMusic.PerformClick()
 
@@ -90,7 +90,7 @@ Public Class FrmMusicLibraryTests
     <Fact>
     Public Sub ScanListsTwoLevelsAndCountsThem()
         MakeFolders("Jazz/Bebop", "Jazz/Swing", "Rock/Punk", "Soul")
-        Using form As frmMusicLibrary = ScanRoot()
+        Using form As frmMusicLibrary = Scan(root)
             Assert.Equal({"Jazz", "Rock", "Soul"}, Names(form.TreeView1.Nodes))
             Dim jazz As TreeNode = form.TreeView1.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Jazz")
             Assert.Equal({"Bebop", "Swing"}, Names(jazz.Nodes))
@@ -107,7 +107,7 @@ Public Class FrmMusicLibraryTests
         mkdir(UnreadableName(&HFE), &H1FF)
         mkdir(UnreadableName(&HFF), &H1FF)
         Try
-            Using form As frmMusicLibrary = ScanRoot()
+            Using form As frmMusicLibrary = Scan(root)
                 Assert.Equal(4, form.TreeView1.Nodes.Count)
                 Assert.Equal(4, form.ProgressBar.Value)
                 Assert.Equal("5 total directories found.", form.Label2.Text)
@@ -121,6 +121,54 @@ Public Class FrmMusicLibraryTests
             rmdir(UnreadableName(&HFE))
             rmdir(UnreadableName(&HFF))
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnreadableChosenFolderIsReported()
+        Directory.CreateDirectory(root)
+        mkdir(UnreadableName(&HFE), &H1FF)
+        Try
+            Using form As frmMusicLibrary = Scan(Directory.GetDirectories(root).Single())
+                Assert.Empty(form.TreeView1.Nodes)
+                Assert.Equal("0 total directories found.", form.Label2.Text)
+                Assert.Contains(Path.Combine(root, "bad"), form.TextBox1.Text)
+            End Using
+        Finally
+            rmdir(UnreadableName(&HFE))
+        End Try
+    End Sub
+
+    ' A click on Scan Directory while a scan runs starts no second scan.
+    <Fact>
+    Public Sub ScanIgnoresClicksUntilItEnds()
+        MakeFolders(Enumerable.Range(1, 20).Select(Function(i) "Folder" & i).ToArray())
+        Using form As New frmMusicLibrary(), answers As New DialogAnswers("OK", "OK", "OK", "OK"), clicker As New Timer With {.Interval = 1}
+            AddHandler clicker.Tick, Sub()
+                                         If form.TreeView1.Nodes.Count = 0 OrElse form.Label2.Text <> "" OrElse Application.OpenForms.Count > 1 Then Exit Sub
+                                         clicker.Stop()
+                                         form.btnSearchForMusic.PerformClick()
+                                     End Sub
+            form.Show()
+            form.OpenFolder.SelectedPath = root
+            clicker.Start()
+
+            form.btnSearchForMusic.PerformClick()
+
+            Assert.Equal(2, answers.Unanswered.Count)
+            Assert.Equal(20, form.TreeView1.Nodes.Count)
+            Assert.Equal("20 total directories found.", form.Label2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisplayErrorAddsTheMessageToTheOpenWindow()
+        Using form As New frmMusicLibrary()
+            form.Show()
+
+            DisplayError("Disk not ready")
+
+            Assert.Equal("Error Messages" & Environment.NewLine & "Disk not ready", form.TextBox1.Text)
+        End Using
     End Sub
 
     <Fact>
