@@ -6,11 +6,11 @@ Module Functions
     ''' subfolders returns 0.
     ''' </summary>
     Public Function CountDirectories(ByVal strPath As String) As Integer
-        Dim intMain As New IO.DirectoryInfo(strPath)
-        Dim subsub As IO.FileSystemInfo
+        Dim myDir As New IO.DirectoryInfo(strPath)
+        Dim subDir As IO.FileSystemInfo
         Dim dirCount As Integer
 
-        For Each subsub In intMain.GetDirectories
+        For Each subDir In myDir.GetDirectories
 
             ' Keeps the window responsive while a large folder is listed.
             Application.DoEvents()

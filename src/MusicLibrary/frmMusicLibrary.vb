@@ -23,7 +23,7 @@ Public Class frmMusicLibrary
     Dim path As String
 
     Private Sub btnSearchForMusic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearchForMusic.Click
-        Dim strSubDir As IO.FileSystemInfo
+        Dim subDir As IO.FileSystemInfo
         Dim sub2 As IO.FileSystemInfo
         Dim dirCount, subCount As Integer
 
@@ -38,7 +38,7 @@ Public Class frmMusicLibrary
         ' The first pass counts only top-level subfolders, so the bar steps once per top-level
         ' folder. For example, 5 folders gives a Maximum of 5.
         Try
-            For Each strSubDir In myDir.GetDirectories
+            For Each subDir In myDir.GetDirectories
                 subCount += 1
             Next
             With ProgressBar
@@ -48,16 +48,16 @@ Public Class frmMusicLibrary
                 .Maximum = subCount
             End With
 
-            For Each strSubDir In myDir.GetDirectories
+            For Each subDir In myDir.GetDirectories
                 dirCount += 1
                 Application.DoEvents()
 
                 ProgressBar.PerformStep()
 
-                Dim trDir As New System.Windows.Forms.TreeNode(strSubDir.Name)
+                Dim trDir As New System.Windows.Forms.TreeNode(subDir.Name)
                 TreeView1.Nodes.Add(trDir)
                 TreeView1.Update()
-                Dim myDir2 As New IO.DirectoryInfo(strSubDir.FullName)
+                Dim myDir2 As New IO.DirectoryInfo(subDir.FullName)
                 ' This inner Try logs an error for one unreadable folder and goes on to its next
                 ' sibling.
                 Try
