@@ -63,16 +63,14 @@ internal partial class Module {
         _Left[0] = _Right[0];
     }
     public static unsafe sbyte* CopyChars(sbyte* _First1, sbyte* _First2, uint _Count) {
-        void* result = Module.memcpy(_First1, _First2, _Count);
-        return (sbyte*)result;
+        return (sbyte*)Module.memcpy(_First1, _First2, _Count);
     }
     /// <summary>
     /// memmove rather than memcpy, because erasing shifts a tail within the same buffer, where
     /// source and destination overlap.
     /// </summary>
     public static unsafe sbyte* MoveChars(sbyte* _First1, sbyte* _First2, uint _Count) {
-        void* result = Module.memmove(_First1, _First2, _Count);
-        return (sbyte*)result;
+        return (sbyte*)Module.memmove(_First1, _First2, _Count);
     }
     [System.Runtime.CompilerServices.SpecialName]
     public static unsafe std.a* ContainerBaseAssign(std.a* self, std.a* other) {
@@ -116,8 +114,7 @@ internal partial class Module {
     /// The int at offset 20 holds the length.
     /// </summary>
     public static unsafe uint StringSize(std.b* self) {
-        int size = ((int*)(((sbyte*)self) + 20))[0];
-        return (uint)size;
+        return (uint)((int*)(((sbyte*)self) + 20))[0];
     }
     /// <summary>
     /// Frees any heap buffer and leaves the string empty in inline mode.
@@ -191,17 +188,17 @@ internal partial class Module {
     /// Same rule as StringTidy: a heap pointer at capacity 16 or more, inline bytes otherwise.
     /// </summary>
     public static unsafe sbyte* StringPtr(std.b* self) {
-        void* ptr;
+        sbyte* ptr;
         if (16 <= (uint)(((int*)(((sbyte*)self) + 24))[0]))
         {
-            ptr = (void*)((int*)(((sbyte*)self) + 4))[0];
+            ptr = (sbyte*)((int*)(((sbyte*)self) + 4))[0];
         }
         else
         {
             ptr = ((sbyte*)self) + 4;
         }
         
-        return (sbyte*)ptr;
+        return ptr;
     }
     [System.Runtime.CompilerServices.SpecialName]
     public static unsafe std.ad* WrapAllocatorInit(std.ad* self, std.v* _Al) {
@@ -261,17 +258,17 @@ internal partial class Module {
         eq(self, _Newsize);
     }
     public static unsafe sbyte* StringValPtr(std.x* self) {
-        void* ptr;
+        sbyte* ptr;
         if (16 <= (uint)(((int*)(((sbyte*)self) + 24))[0]))
         {
-            ptr = (void*)((int*)(((sbyte*)self) + 4))[0];
+            ptr = (sbyte*)((int*)(((sbyte*)self) + 4))[0];
         }
         else
         {
             ptr = ((sbyte*)self) + 4;
         }
         
-        return (sbyte*)ptr;
+        return ptr;
     }
     [System.Runtime.CompilerServices.SpecialName]
     public static unsafe std.ae* WrapIoAllocatorInit(std.ae* self, std.w* _Al) {
@@ -341,17 +338,17 @@ internal partial class Module {
         return 0 < _Newsize;
     }
     public static unsafe sbyte* StringMutablePtr(std.b* self) {
-        void* ptr;
+        sbyte* ptr;
         if (16 <= (uint)(((int*)(((sbyte*)self) + 24))[0]))
         {
-            ptr = (void*)((int*)(((sbyte*)self) + 4))[0];
+            ptr = (sbyte*)((int*)(((sbyte*)self) + 4))[0];
         }
         else
         {
             ptr = ((sbyte*)self) + 4;
         }
         
-        return (sbyte*)ptr;
+        return ptr;
     }
     public static unsafe void Deallocate(std.v* self, sbyte* _Ptr, uint count) {
         delete(_Ptr);
@@ -380,8 +377,7 @@ internal partial class Module {
         return self;
     }
     public static unsafe uint StringValSize(std.x* self) {
-        int size = ((int*)(((sbyte*)self) + 20))[0];
-        return (uint)size;
+        return (uint)((int*)(((sbyte*)self) + 20))[0];
     }
     /// <summary>
     /// Same contract as StringGrow, for std.x strings.
@@ -418,57 +414,55 @@ internal partial class Module {
         return 0 < _Newsize;
     }
     public static unsafe sbyte* StringValMutablePtr(std.x* self) {
-        void* ptr;
+        sbyte* ptr;
         if (16 <= (uint)(((int*)(((sbyte*)self) + 24))[0]))
         {
-            ptr = (void*)((int*)(((sbyte*)self) + 4))[0];
+            ptr = (sbyte*)((int*)(((sbyte*)self) + 4))[0];
         }
         else
         {
             ptr = ((sbyte*)self) + 4;
         }
         
-        return (sbyte*)ptr;
+        return ptr;
     }
     public static unsafe void DeallocateIo(std.w* self, sbyte* _Ptr, uint count) {
         FreeBlock(_Ptr);
     }
     /// <summary>
     /// Returns one below the allocator limit, with a floor of 1. With the limit at uint.MaxValue,
-    /// this gives 4294967295 - 1 = 4294967294. The int cast yields -1, minus 1 gives -2, and -2
-    /// converts back to 4294967294.
+    /// this gives 4294967295 - 1 = 4294967294.
     /// </summary>
     public static unsafe uint StringMaxSize(std.b* self) {
         uint maxSize = AllocatorMaxSize(((std.v*)self));
-        int result;
+        uint result;
         if (maxSize <= 1)
         {
             result = 1;
         }
         else
         {
-            result = (int)maxSize - 1;
+            result = maxSize - 1;
         }
         
-        return (uint)result;
+        return result;
     }
     public static unsafe uint StringValMaxSize(std.x* self) {
         uint maxSize = AllocatorMaxSize(((std.v*)self));
-        int result;
+        uint result;
         if (maxSize <= 1)
         {
             result = 1;
         }
         else
         {
-            result = (int)maxSize - 1;
+            result = maxSize - 1;
         }
         
-        return (uint)result;
+        return result;
     }
     public static unsafe sbyte* Allocate(std.v* self, uint _Count) {
-        sbyte* block = AllocateChars(_Count, null);
-        return block;
+        return AllocateChars(_Count, null);
     }
     /// <summary>
     /// Always returns uint.MaxValue.
@@ -501,7 +495,6 @@ internal partial class Module {
     /// terminator.
     /// </summary>
     public static unsafe sbyte* AllocateChars(uint _Count, sbyte* hint) {
-        void* block = @new((uint)((_Count * sizeof(sbyte))));
-        return (sbyte*)block;
+        return (sbyte*)@new(_Count * sizeof(sbyte));
     }
 }
