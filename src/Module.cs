@@ -78,7 +78,7 @@ internal partial class Module {
     }
     [System.Runtime.CompilerServices.SpecialName]
     public static unsafe std._DebugHeapString* DebugHeapStringAssign(std._DebugHeapString* self, std._DebugHeapString* _Right) {
-        dy(((std.x*)self), ((std.x*)_Right));
+        StringValAssign(((std.x*)self), ((std.x*)_Right));
         return self;
     }
     [System.Runtime.CompilerServices.SpecialName]
@@ -98,7 +98,7 @@ internal partial class Module {
     [System.Runtime.CompilerServices.SpecialName]
     public static unsafe std.locale* LocaleAssign(std.locale* self, std.locale* _Right) {
         ((int*)self)[0] = ((int*)_Right)[0];
-        du((*((int*)self)));
+        LocaleAddRef((*((int*)self)));
         return self;
     }
     /// <summary>
@@ -123,7 +123,7 @@ internal partial class Module {
         StringValTidy(self, true, 0);
     }
     [System.Runtime.CompilerServices.SpecialName]
-    public static unsafe std.w* AssignIoAllocator(std.w* self, std.w* other) {
+    public static unsafe std.w* DebugHeapAllocatorAssign(std.w* self, std.w* other) {
         AllocatorAssign(((std.v*)self), ((std.v*)other));
         return self;
     }
@@ -148,14 +148,14 @@ internal partial class Module {
         // shift the characters, and _Roff + count would then point past the wanted part.
         if (self == _Right)
         {
-            StringErase(self, (_Roff + count), bp);
+            StringErase(self, (_Roff + count), StringNpos);
             StringErase(self, 0, _Roff);
         }
         else if (StringGrow(self, count, false))
         {
             // StringGrow returns false for a zero count, so nothing is copied then.
             CopyChars(StringMutablePtr(self), StringPtr(_Right) + (int)(_Roff), count);
-            el(self, count);
+            StringSetSize(self, count);
         }
         
         return self;
@@ -182,7 +182,7 @@ internal partial class Module {
         }
         
         ((int*)(((sbyte*)self) + 24))[0] = 15;
-        el(self, _Newsize);
+        StringSetSize(self, _Newsize);
     }
     /// <summary>
     /// Same rule as StringTidy: a heap pointer at capacity 16 or more, inline bytes otherwise.
@@ -226,20 +226,20 @@ internal partial class Module {
         
         if (self == _Right)
         {
-            StringValErase(self, (_Roff + count), bo);
+            StringValErase(self, (_Roff + count), StringValNpos);
             StringValErase(self, 0, _Roff);
         }
         else if (StringValGrow(self, count, false))
         {
             CopyChars(StringValMutablePtr(self), StringValPtr(_Right) + (int)(_Roff), count);
-            eq(self, count);
+            StringValSetSize(self, count);
         }
         
         return self;
     }
     /// <summary>
-    /// Same layout as StringTidy, but the heap block goes back through DeallocateIo (free) rather
-    /// than Deallocate (delete). Keep each string kind on its own release path.
+    /// Same layout as StringTidy, but the heap block goes back through DeallocateDebugHeap (free)
+    /// rather than Deallocate (delete). Keep each string kind on its own release path.
     /// </summary>
     public static unsafe void StringValTidy(std.x* self, bool _Built, uint _Newsize) {
         if (_Built && 16 <= (uint)(((int*)(((sbyte*)self) + 24))[0]))
@@ -251,11 +251,11 @@ internal partial class Module {
                 CopyChars(((sbyte*)self) + 4, ptr, _Newsize);
             }
             
-            DeallocateIo(((std.w*)self), ptr, (uint)((((int*)(((sbyte*)self) + 24))[0] + 1)));
+            DeallocateDebugHeap(((std.w*)self), ptr, (uint)((((int*)(((sbyte*)self) + 24))[0] + 1)));
         }
         
         ((int*)(((sbyte*)self) + 24))[0] = 15;
-        eq(self, _Newsize);
+        StringValSetSize(self, _Newsize);
     }
     public static unsafe sbyte* StringValPtr(std.x* self) {
         sbyte* ptr;
@@ -271,8 +271,8 @@ internal partial class Module {
         return ptr;
     }
     [System.Runtime.CompilerServices.SpecialName]
-    public static unsafe std.ae* WrapIoAllocatorInit(std.ae* self, std.w* _Al) {
-        AssignIoAllocator(((std.w*)self), _Al);
+    public static unsafe std.ae* WrapDebugHeapAllocatorInit(std.ae* self, std.w* _Al) {
+        DebugHeapAllocatorAssign(((std.w*)self), _Al);
         return self;
     }
     /// <summary>
@@ -296,7 +296,7 @@ internal partial class Module {
         {
             MoveChars(StringMutablePtr(self) + (int)(_Off), StringMutablePtr(self) + ((int)(_Off) + (int)(_Count)), (uint)(((int*)(((sbyte*)self) + 20))[0]) - _Off - _Count);
             uint newSize = (uint)(((int*)(((sbyte*)self) + 20))[0]) - _Count;
-            el(self, newSize);
+            StringSetSize(self, newSize);
         }
         
         return self;
@@ -314,7 +314,7 @@ internal partial class Module {
         
         if ((uint)(((int*)(((sbyte*)self) + 24))[0]) < _Newsize)
         {
-            eu(self, _Newsize, (uint)(((int*)(((sbyte*)self) + 20))[0]));
+            StringReallocate(self, _Newsize, (uint)(((int*)(((sbyte*)self) + 20))[0]));
         }
         else if (_Trim && _Newsize < 16)
         {
@@ -332,7 +332,7 @@ internal partial class Module {
         }
         else if (_Newsize == 0)
         {
-            el(self, 0);
+            StringSetSize(self, 0);
         }
         
         return 0 < _Newsize;
@@ -371,7 +371,7 @@ internal partial class Module {
         {
             MoveChars(StringValMutablePtr(self) + (int)(_Off), StringValMutablePtr(self) + ((int)(_Off) + (int)(_Count)), (uint)(((int*)(((sbyte*)self) + 20))[0]) - _Off - _Count);
             uint newSize = (uint)(((int*)(((sbyte*)self) + 20))[0]) - _Count;
-            eq(self, newSize);
+            StringValSetSize(self, newSize);
         }
         
         return self;
@@ -390,7 +390,7 @@ internal partial class Module {
         
         if ((uint)(((int*)(((sbyte*)self) + 24))[0]) < _Newsize)
         {
-            ew(self, _Newsize, (uint)(((int*)(((sbyte*)self) + 20))[0]));
+            StringValReallocate(self, _Newsize, (uint)(((int*)(((sbyte*)self) + 20))[0]));
         }
         else if (_Trim && _Newsize < 16)
         {
@@ -408,7 +408,7 @@ internal partial class Module {
         }
         else if (_Newsize == 0)
         {
-            eq(self, 0);
+            StringValSetSize(self, 0);
         }
         
         return 0 < _Newsize;
@@ -426,7 +426,7 @@ internal partial class Module {
         
         return ptr;
     }
-    public static unsafe void DeallocateIo(std.w* self, sbyte* _Ptr, uint count) {
+    public static unsafe void DeallocateDebugHeap(std.w* self, sbyte* _Ptr, uint count) {
         FreeBlock(_Ptr);
     }
     /// <summary>
